@@ -356,7 +356,7 @@ Public Class 歴シ
 
         Me.Show()
 
-        Sysdir = My.Application.Info.DirectoryPath & "\"
+        Sysdir = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
 
         Dim lines() As String = IO.File.ReadAllLines(Sysdir & "setting.txt", System.Text.Encoding.Default)
 
