@@ -632,7 +632,7 @@ Public Class 歴シ
                 Loop
             End If
 
-            Array.Clear(Hei, 0, Daihyo_kazu)
+            Array.Clear(Hei, 0, Hei.Length)
 
             TextBox_year.Text = Format(nen, "0000")
             TextBox_month.Text = Format(getu, "00")
