@@ -2,7 +2,7 @@ Friend Module TestMap
 
     ''' <summary>
     ''' Saves the two images and a setting.txt naming them where 歴シ_Load reads it, then shows a
-    ''' new 歴シ form, which loads them. Each value is one pixel's colour, rows first.
+    ''' new 歴シ form, which loads them. Each value is one pixel, rows first, as bmp_to_int reads it.
     ''' </summary>
     Function Open(ByVal realms(,) As Integer, ByVal land(,) As Integer) As 歴シ.歴シ
         Dim dir As String = 歴シ.My.MyProject.Application.Info.DirectoryPath
@@ -19,7 +19,10 @@ Friend Module TestMap
         Using b As New Bitmap(data.GetLength(1), data.GetLength(0), Imaging.PixelFormat.Format24bppRgb)
             For r As Integer = 0 To data.GetLength(0) - 1
                 For c As Integer = 0 To data.GetLength(1) - 1
-                    b.SetPixel(c, r, Color.FromArgb(255, Color.FromArgb(data(r, c))))
+                    Dim v As Integer = data(r, c)
+                    ' A 24-bit pixel is stored blue first, and bmp_to_int reads the first byte as
+                    ' the highest.
+                    b.SetPixel(c, r, Color.FromArgb(v And 255, (v >> 8) And 255, v >> 16))
                 Next
             Next
             b.Save(path, Imaging.ImageFormat.Bmp)
@@ -27,3 +30,19 @@ Friend Module TestMap
     End Sub
 
 End Module
+
+''' <summary>
+''' Always draws the highest value allowed, so that the rules that take a random draw give one
+''' known result.
+''' </summary>
+Friend Class HighestRandom
+    Inherits Random
+
+    Public Overrides Function [Next](ByVal maxValue As Integer) As Integer
+        Return maxValue - 1
+    End Function
+
+    Public Overrides Function [Next](ByVal minValue As Integer, ByVal maxValue As Integer) As Integer
+        Return maxValue - 1
+    End Function
+End Class
