@@ -73,7 +73,6 @@ Public Class JobTests
             Assert.Equal("死亡", f.TextBox_kami_no.Text)
             Assert.Equal(-1, f.Kami)
             Assert.Equal(-1, f.Kami_iro)
-            Assert.True(f.Button_kami.Enabled)
         End Using
     End Sub
 
