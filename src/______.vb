@@ -30,16 +30,15 @@ Module _画像と配列
 
         ReDim idata(h - 1, w - 1)
 
-        max = w * h * 3
-
         bmpDate = gazou.LockBits(New Drawing.Rectangle(0, 0, w, h), _
-                        Imaging.ImageLockMode.ReadWrite, gazou.PixelFormat)
+                        Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format24bppRgb)
+        max = bmpDate.Stride * h
 
         ptr = bmpDate.Scan0  'ロックしたメイン画面の先頭
         Dim rgbValues(max - 1) As Byte
         System.Runtime.InteropServices.Marshal.Copy(ptr, rgbValues, 0, max)
-        idx = 0
         For i = 0 To h - 1
+            idx = i * bmpDate.Stride
             For j = 0 To w - 1
                 '色は3次元で表されるが、それを1次元に圧縮する。
                 r = rgbValues(idx) * 256 * 256
@@ -85,17 +84,16 @@ Module _画像と配列
         h = gazou.Height
         w = gazou.Width
 
-        max = w * h * 3
-
         bmpDate = gazou.LockBits(New Drawing.Rectangle(0, 0, w, h), _
-                        Imaging.ImageLockMode.ReadWrite, gazou.PixelFormat)
+                        Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format24bppRgb)
+        max = bmpDate.Stride * h
 
         ptr = bmpDate.Scan0
 
         ReDim bmem(max - 1) 'byteの最大値は255
-        idx = 0
         adr = 256 * 256
         For i = 0 To h - 1
+            idx = i * bmpDate.Stride
             For j = 0 To w - 1
                 icol = idata(i, j)
                 b1 = CType(icol \ adr, Byte)

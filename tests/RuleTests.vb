@@ -135,6 +135,20 @@ Public Class RuleTests
             b.UnlockBits(d)
             Assert.Equal(New Byte() {10, 20, 30, 10, 20, 30}, bytes.Take(6).ToArray())
         End Using
+
+        ' A width of 3 pads each 24-bit row to 12 bytes, and a 32-bit pixel takes four bytes.
+        For Each format As Imaging.PixelFormat In {Imaging.PixelFormat.Format24bppRgb, Imaging.PixelFormat.Format32bppArgb}
+            Using b As New Bitmap(3, 2, format)
+                b.SetPixel(0, 1, Color.FromArgb(30, 20, 10))
+                Dim data(,) As Integer = Nothing
+                bmp_to_int(b, data)
+                Assert.Equal(660510, data(1, 0))
+
+                data(1, 2) = 660510
+                int_to_bmp(data, b)
+                Assert.Equal(Color.FromArgb(30, 20, 10).ToArgb(), b.GetPixel(2, 1).ToArgb())
+            End Using
+        Next
     End Sub
 
     <Fact>
