@@ -735,6 +735,7 @@ Public Class 歴シ
                 ' Drawing with CreateGraphics is not kept, and a repaint of the control erases it.
                 Dim gg As Graphics = PictureBox1.CreateGraphics
                 gg.DrawImage(Daihyo_image, 0, 0, PictureBox1.Width, PictureBox1.Height)
+                gg.Dispose()
             Else
                 Dim fff As String
                 If CheckBox_bmp.Checked = True Then
