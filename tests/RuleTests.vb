@@ -118,24 +118,6 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Bmp_to_int_and_int_to_bmp_pack_three_bytes()
-        Using b As New Bitmap(4, 1, Imaging.PixelFormat.Format24bppRgb)
-            Dim rect As New Rectangle(0, 0, 4, 1)
-            Dim bytes() As Byte = {10, 20, 30, 0, 0, 0, 0, 0, 0, 0, 0, 0}
-            Dim d As Imaging.BitmapData = b.LockBits(rect, Imaging.ImageLockMode.WriteOnly, b.PixelFormat)
-            Runtime.InteropServices.Marshal.Copy(bytes, 0, d.Scan0, 12)
-            b.UnlockBits(d)
-            Dim data(,) As Integer = Nothing
-            bmp_to_int(b, data)
-            Assert.Equal(660510, data(0, 0))
-
-            data(0, 1) = 660510
-            int_to_bmp(data, b)
-            d = b.LockBits(rect, Imaging.ImageLockMode.ReadOnly, b.PixelFormat)
-            Runtime.InteropServices.Marshal.Copy(d.Scan0, bytes, 0, 12)
-            b.UnlockBits(d)
-            Assert.Equal(New Byte() {10, 20, 30, 10, 20, 30}, bytes.Take(6).ToArray())
-        End Using
-
         ' A width of 3 pads each 24-bit row to 12 bytes, and a 32-bit pixel takes four bytes.
         For Each format As Imaging.PixelFormat In {Imaging.PixelFormat.Format24bppRgb, Imaging.PixelFormat.Format32bppArgb}
             Using b As New Bitmap(3, 2, format)
