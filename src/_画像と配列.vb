@@ -21,7 +21,7 @@ Module _画像と配列
         Dim g As Integer
         Dim b As Integer
         Dim ptr As IntPtr   'ロックするメモリの先頭アドレスに対応するIntPtr
-        Dim bmpDate As Imaging.BitmapData   ' ロック領域データ
+        Dim bmpData As Imaging.BitmapData   ' ロック領域データ
         Dim max As Integer  '取り込む色の上限の色数
         Dim idx As Integer  '配列のインデックス
 
@@ -30,15 +30,15 @@ Module _画像と配列
 
         ReDim idata(h - 1, w - 1)
 
-        bmpDate = gazou.LockBits(New Drawing.Rectangle(0, 0, w, h), _
+        bmpData = gazou.LockBits(New Drawing.Rectangle(0, 0, w, h), _
                         Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format24bppRgb)
-        max = bmpDate.Stride * h
+        max = bmpData.Stride * h
 
-        ptr = bmpDate.Scan0  'ロックしたメイン画面の先頭
+        ptr = bmpData.Scan0  'ロックしたメイン画面の先頭
         Dim rgbValues(max - 1) As Byte
         System.Runtime.InteropServices.Marshal.Copy(ptr, rgbValues, 0, max)
         For i = 0 To h - 1
-            idx = i * bmpDate.Stride
+            idx = i * bmpData.Stride
             For j = 0 To w - 1
                 '色は3次元で表されるが、それを1次元に圧縮する。
                 r = rgbValues(idx) * 256 * 256
@@ -51,7 +51,7 @@ Module _画像と配列
         Next i
 
         'ビットマップのロックを解除
-        gazou.UnlockBits(bmpDate)
+        gazou.UnlockBits(bmpData)
 
 
     End Sub
@@ -75,7 +75,7 @@ Module _画像と配列
         Dim b2 As Byte
         Dim b3 As Byte
         Dim ptr As IntPtr   'ロックするメモリの先頭アドレスに対応するIntPtr
-        Dim bmpDate As Imaging.BitmapData   ' ロック領域データ
+        Dim bmpData As Imaging.BitmapData   ' ロック領域データ
         Dim max As Integer  '取り込む色の上限の色数
         Dim idx As Integer  '配列のインデックス
         Dim adr As Integer
@@ -84,16 +84,16 @@ Module _画像と配列
         h = gazou.Height
         w = gazou.Width
 
-        bmpDate = gazou.LockBits(New Drawing.Rectangle(0, 0, w, h), _
+        bmpData = gazou.LockBits(New Drawing.Rectangle(0, 0, w, h), _
                         Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format24bppRgb)
-        max = bmpDate.Stride * h
+        max = bmpData.Stride * h
 
-        ptr = bmpDate.Scan0
+        ptr = bmpData.Scan0
 
         ReDim bmem(max - 1) 'byteの最大値は255
         adr = 256 * 256
         For i = 0 To h - 1
-            idx = i * bmpDate.Stride
+            idx = i * bmpData.Stride
             For j = 0 To w - 1
                 icol = idata(i, j)
                 b1 = CType(icol \ adr, Byte)
@@ -116,7 +116,7 @@ Module _画像と配列
         ' The copy must come before UnlockBits, because Scan0 is only valid while the bits are
         ' locked.
         System.Runtime.InteropServices.Marshal.Copy(bmem, 0, ptr, max)
-        gazou.UnlockBits(bmpDate)
+        gazou.UnlockBits(bmpData)
 
     End Sub
 
