@@ -366,15 +366,15 @@ Public Class 歴シ
         PictureBox1.Image = Image.FromFile(Daihyo_file)
         My.Application.DoEvents()
 
-        Dim bbb As Bitmap
+        Dim tochi_image As Bitmap
 
 
         ''''''''''''''''''
         '土地値取得
-        bbb = Image.FromFile(tochi_file)
+        tochi_image = Image.FromFile(tochi_file)
 
-        ReDim Tochi_data(bbb.Height - 1, bbb.Width - 1)
-        bmp_to_int(bbb, Tochi_data)
+        ReDim Tochi_data(tochi_image.Height - 1, tochi_image.Width - 1)
+        bmp_to_int(tochi_image, Tochi_data)
 
         ''''''''''''''''''''''
 
@@ -383,13 +383,13 @@ Public Class 歴シ
         Daihyo_image = Image.FromFile(Daihyo_file)
         ' Both arrays take the land image's size, and every pixel index is used in both, so the
         ' two images must match.
-        ReDim Daihyo_data(bbb.Height - 1, bbb.Width - 1)
+        ReDim Daihyo_data(tochi_image.Height - 1, tochi_image.Width - 1)
         bmp_to_int(Daihyo_image, Daihyo_data)
 
-        Dim zz As New ArrayList
-        zz = Get_uniq_youso(Daihyo_data) '異なるデータを取得
+        Dim iro_list As New ArrayList
+        iro_list = Get_uniq_youso(Daihyo_data) '異なるデータを取得
 
-        Daihyo_kazu = zz.Count
+        Daihyo_kazu = iro_list.Count
 
         TextBox_man.Text = Daihyo_kazu.ToString()
         My.Application.DoEvents()
@@ -397,8 +397,8 @@ Public Class 歴シ
         ' Indexes are given in first-seen scan order. Daihyo_table maps a colour to its index and
         ' Daihyo_table2 maps it back.
         Dim m As Integer = 0
-        For r As Integer = 0 To bbb.Height - 1
-            For c As Integer = 0 To bbb.Width - 1
+        For r As Integer = 0 To tochi_image.Height - 1
+            For c As Integer = 0 To tochi_image.Width - 1
                 Dim uc As Integer = Daihyo_data(r, c)
                 If Daihyo_table.ContainsKey(uc) = False Then
                     Daihyo_table(uc) = m
@@ -424,10 +424,10 @@ Public Class 歴シ
 
 
         Dim itiz As Integer
-        Dim daihyo_iro As Integer
-        daihyo_iro = Get_max_youso(Daihyo_data, itiz)
+        Dim max_kazu As Integer
+        max_kazu = Get_max_youso(Daihyo_data, itiz)
 
-        TextBox_k1.Text = daihyo_iro.ToString()
+        TextBox_k1.Text = max_kazu.ToString()
         My.Application.DoEvents()
 
         TextBox_year.Text = Format(0, "0000")
@@ -504,8 +504,8 @@ Public Class 歴シ
         Dim getu As Integer = 0
         ReDim Hei(Daihyo_kazu - 1)
 
-        Dim baly As ArrayList = New ArrayList
-        baly = Get_uniq_youso(Daihyo_data)
+        Dim iro_list As ArrayList = New ArrayList
+        iro_list = Get_uniq_youso(Daihyo_data)
 
         Do
             getu = getu + 1
@@ -572,7 +572,7 @@ Public Class 歴シ
             ' With few realms left, battles follow borders instead, handling up to Senkai distinct
             ' realms in random order.
             If Daihyo_kazu < kei2 Then
-                Dim itiz(baly.Count - 1) As Boolean
+                Dim itiz(iro_list.Count - 1) As Boolean
                 Dim CT As Integer = 0
 
                 Do
@@ -580,7 +580,7 @@ Public Class 歴シ
                     ' Rejection sampling until an unused realm is found. The loop below exits
                     ' before every realm has been used, so this always ends.
                     Do
-                        rrr = Ransu.Next(baly.Count)
+                        rrr = Ransu.Next(iro_list.Count)
                         If itiz(rrr) = False Then
                             itiz(rrr) = True
                             Exit Do
@@ -588,9 +588,9 @@ Public Class 歴シ
                     Loop
 
                     Dim p1 As ArrayList = New ArrayList
-                    ' baly is from the start of the month, so a realm wiped out since then gives
-                    ' an empty border list and does nothing.
-                    Dim uuc As Integer = baly(rrr)
+                    ' iro_list is from the start of the month, so a realm wiped out since then
+                    ' gives an empty border list and does nothing.
+                    Dim uuc As Integer = iro_list(rrr)
                     p1 = get_sakai(uuc)
                     array_rond(p1)
 
@@ -619,7 +619,7 @@ Public Class 歴シ
                         Exit Do
                     End If
                     Dim m As Boolean = True
-                    For ci As Integer = 0 To baly.Count - 1
+                    For ci As Integer = 0 To iro_list.Count - 1
                         If itiz(ci) = False Then
                             m = False
                             Exit For
@@ -637,9 +637,9 @@ Public Class 歴シ
             TextBox_year.Text = Format(nen, "0000")
             TextBox_month.Text = Format(getu, "00")
 
-            baly.Clear()
-            baly = Get_uniq_youso(Daihyo_data)
-            Daihyo_kazu = baly.Count
+            iro_list.Clear()
+            iro_list = Get_uniq_youso(Daihyo_data)
+            Daihyo_kazu = iro_list.Count
             TextBox_man.Text = Daihyo_kazu.ToString()
 
             ' The enabled state of Button_kamiend serves as the flag that a favoured realm is set.
