@@ -386,7 +386,7 @@ Public Class 歴シ
         ReDim Daihyo_data(tochi_image.Height - 1, tochi_image.Width - 1)
         bmp_to_int(Daihyo_image, Daihyo_data)
 
-        Dim iro_list As New ArrayList
+        Dim iro_list As ArrayList
         iro_list = Get_uniq_youso(Daihyo_data) '異なるデータを取得
 
         Daihyo_kazu = iro_list.Count
@@ -504,7 +504,7 @@ Public Class 歴シ
         Dim getu As Integer = 0
         ReDim Hei(Daihyo_kazu - 1)
 
-        Dim iro_list As ArrayList = New ArrayList
+        Dim iro_list As ArrayList
         iro_list = Get_uniq_youso(Daihyo_data)
 
         Do
@@ -587,7 +587,7 @@ Public Class 歴シ
                         End If
                     Loop
 
-                    Dim p1 As ArrayList = New ArrayList
+                    Dim p1 As ArrayList
                     ' iro_list is from the start of the month, so a realm wiped out since then
                     ' gives an empty border list and does nothing.
                     Dim uuc As Integer = iro_list(rrr)
